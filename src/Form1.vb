@@ -330,6 +330,11 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Mono raises Load again when a change of ShowInTaskbar recreates the window handle;
+        ' the body runs only the first time, or the columns and jobs would be added twice.
+        Static laddad As Boolean
+        If laddad Then Exit Sub
+        laddad = True
         Try
             ' Storlekar
             Me.Width = 727
@@ -493,10 +498,10 @@ Public Class Form1
                 FileOpen(1, dra2.FullName, OpenMode.Input)
                 Dim variabel As Object
                 variabel = LineInput(1)
-                ' Strips the last 7 characters, the length of ".welritec_gk": "Jobb 1.welritec_gk" gives
-                ' "Jobb 1". A first line shorter than 7 characters throws and stops loading
+                ' Strips the last 12 characters, the length of ".welritec_gk": "Jobb 1.welritec_gk" gives
+                ' "Jobb 1". A first line shorter than 12 characters throws and stops loading
                 ' the remaining files.
-                variabel = variabel.Substring(0, variabel.Length - 7)
+                variabel = variabel.Substring(0, variabel.Length - 12)
                 row1(0) = variabel
 
                 variabel = LineInput(1)
@@ -811,9 +816,8 @@ Public Class Form1
             Dim täljare As DateTime = Today
             Dim simpel As Date = täljare.Date
 
-            Dim hittilldatum As Date = CType(frmsetup.txtsökuppdateringdatum.Text, Date)
-
             If frmsetup.txtsökuppdateringdatum.Text <> "" Then
+                Dim hittilldatum As Date = CType(frmsetup.txtsökuppdateringdatum.Text, Date)
                 täljare = DateTime.Now
                 täljare = täljare.AddDays(-7)
                 ' Checks at most once per 7 days after the saved date. Example: saved on the

@@ -6,10 +6,10 @@ Public Class frmNy
             ' the focused row and its file. Any other title saves nothing, yet still refreshes and
             ' closes.
             If Me.Text = "Ny" Then
-                ' The last 7 characters of the file name are cut off for the list label, so
-                ' "jobbnamn1234567" shows as "jobbnamn". A name shorter than 7 characters throws,
-                ' and the catch below reports it.
-                Dim arbetsstation As ListViewItem = New ListViewItem(lblfilnamn.Text.Substring(0, lblfilnamn.Text.Length - 7))
+                ' The last 12 characters of the file name, ".welritec_gk", are cut off for the list
+                ' label, so "jobbnamn.welritec_gk" shows as "jobbnamn". A name shorter than 12
+                ' characters throws, and the catch below reports it.
+                Dim arbetsstation As ListViewItem = New ListViewItem(lblfilnamn.Text.Substring(0, lblfilnamn.Text.Length - 12))
                 Form1.ListView1.Items.Add(arbetsstation)
                 ' Output mode replaces any existing file. Lines are written in this order: file
                 ' name, Ja/Nej, path, start time, then seven 0/1 day flags from Monday to Sunday.
@@ -98,7 +98,7 @@ Public Class frmNy
                 Dim Index As Integer = CInt(lblmarkerad.Text)
                 ' FocusedItem must be the job being edited and must already have at least 12
                 ' columns.
-                Form1.ListView1.FocusedItem.SubItems(0).Text = lblfilnamn.Text.Substring(0, lblfilnamn.Text.Length - 7)
+                Form1.ListView1.FocusedItem.SubItems(0).Text = lblfilnamn.Text.Substring(0, lblfilnamn.Text.Length - 12)
                 FileOpen(1, Application.StartupPath + "\" + lblfilnamn.Text, OpenMode.Output)
                 PrintLine(1, lblfilnamn.Text)
                 If chkaktiv.Checked = True Then
