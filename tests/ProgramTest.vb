@@ -41,7 +41,7 @@ Public MustInherit Class ProgramTest
         Return file
     End Function
 
-    ''' <summary>A file or folder of the test's own, removed afterwards.</summary>
+    ''' <summary>A file or folder of the test's own, in the program's folder unless rooted; removed afterwards.</summary>
     Protected Function Temp(name As String) As String
         Dim file As String = Path.Combine(Dir, name)
         Created.Add(file)

@@ -2,10 +2,16 @@
 Public Class RunTest
     Inherits ProgramTest
 
+    Private SyncLog As String
+
+    <SetUp>
+    Public Sub RemoveTheSyncLogAfterwards()
+        SyncLog = Temp("LastSyncs.log")
+    End Sub
+
     ''' <summary>The lines that the sync program's stand-in wrote, one a start.</summary>
     Private Function Started() As String()
-        Dim log As String = Temp("LastSyncs.log")
-        Return If(IO.File.Exists(log), IO.File.ReadAllLines(log), {})
+        Return If(IO.File.Exists(SyncLog), IO.File.ReadAllLines(SyncLog), {})
     End Function
 
     <Test>

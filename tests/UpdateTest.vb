@@ -16,8 +16,7 @@ Public Class UpdateTest
 
     ''' <summary>Publishes a version through the vendor site's stand-in that the test command started.</summary>
     Private Sub Publish(version As String)
-        Dim file As String = Path.Combine(Environment.GetEnvironmentVariable("VENDOR_SITE_DIR"), "program", "ralbetia_version.txt")
-        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        Dim file As String = Temp(Path.Combine(Environment.GetEnvironmentVariable("VENDOR_SITE_DIR"), "program", "ralbetia_version.txt"))
         IO.File.WriteAllText(file, version)
     End Sub
 
