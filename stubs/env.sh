@@ -3,8 +3,9 @@
 stubs=$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)
 dotnet build "$stubs/vendorsite" -nologo -v q
 export MONO_IOMAP=all PATH="$stubs/bin:$PATH" VENDOR_SITE_DIR="${VENDOR_SITE_DIR:-$stubs/site}"
-export http_proxy="http://127.0.0.1:${VENDOR_SITE_PORT:-8642}"
+port=${VENDOR_SITE_PORT:-8642}
+export http_proxy="http://127.0.0.1:$port"
 # The per-user Run key that every Windows machine has; Mono's registry starts without it.
 mkdir -p ~/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run "$VENDOR_SITE_DIR/program"
-mono "$stubs/vendorsite/bin/Debug/net48/VendorSite.exe" "${VENDOR_SITE_PORT:-8642}" "$VENDOR_SITE_DIR" &
+mono "$stubs/vendorsite/bin/Debug/net48/VendorSite.exe" "$port" "$VENDOR_SITE_DIR" &
 trap "kill $!" EXIT

@@ -21,8 +21,9 @@ Module VendorSite
                 Loop
                 If Not target.StartsWith("/") Then target = New Uri(target).AbsolutePath
                 Dim file As String = Path.Combine(args(1), Uri.UnescapeDataString(target).TrimStart("/"c))
-                Dim body As Byte() = If(System.IO.File.Exists(file), System.IO.File.ReadAllBytes(file), New Byte() {})
-                Dim head As String = If(System.IO.File.Exists(file), "HTTP/1.1 200 OK", "HTTP/1.1 404 Not Found") & vbCrLf &
+                Dim found As Boolean = System.IO.File.Exists(file)
+                Dim body As Byte() = If(found, System.IO.File.ReadAllBytes(file), New Byte() {})
+                Dim head As String = If(found, "HTTP/1.1 200 OK", "HTTP/1.1 404 Not Found") & vbCrLf &
                     "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf
                 stream.Write(Encoding.ASCII.GetBytes(head), 0, head.Length)
                 stream.Write(body, 0, body.Length)
