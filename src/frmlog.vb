@@ -53,6 +53,7 @@ Public Class frmlog
                 ' Adding CRLF to each line keeps the line breaks, so the text also ends with one.
                 logText = logText & oRead.ReadLine & vbCrLf
             Loop
+            oRead.Close()
             TextBox1.Text = logText
             ' Putting the caret at the start keeps the view at the top of the file.
             TextBox1.SelectionStart = 0

@@ -100,6 +100,8 @@ Public Class SettingsTest
         Assert.That(log.TextBox1.Text, [Is].EqualTo("nyast" & vbCrLf))
         log.ListBox1.SelectedIndex = 0
         Assert.That(log.TextBox1.Text, [Is].EqualTo("äldst" & vbCrLf))
+        ' The shown files are closed again: the sync program can still write to them.
+        Assert.DoesNotThrow(Sub() IO.File.AppendAllText(Path.Combine(folder, "a.log"), "!"))
     End Sub
 
     <Test>
