@@ -557,6 +557,7 @@ Public Class Form1
             If ListView1.Items.Count > 0 Then ListView1.Items(0).Selected = True
         Catch ex As Exception
             listkördajobb.Items.Add("FEL: " & ex.Message)
+            FileClose(1)
         End Try
     End Sub
     Private Sub ListView1_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles ListView1.MouseDoubleClick

@@ -14,6 +14,15 @@ Public Class JobsTest
     End Sub
 
     <Test>
+    Public Sub ShortJobFileIsReportedAndTheSettingsStillLoad()
+        Job("Kort", "Ja", "/nowhere/k.welritec_batch", "09:00", "")
+        WriteSettings("/var/log", Dir, "False", "False", "False", "")
+        Dim f As Form1 = Start()
+        Assert.That(Info(f).Single(), Does.StartWith("FEL: "))
+        Assert.That(Global.RalbeTia.My.Forms.frmsetup.txtsökväg.Text, [Is].EqualTo("/var/log"))
+    End Sub
+
+    <Test>
     Public Sub NewJobFromAFileIsSavedBesideTheProgram()
         Dim f As Form1 = Start()
         Dim source As String = Temp("Natt.welritec_batch")
