@@ -676,6 +676,7 @@ Public Class Form1
 
             ListView1.Items(i).UseItemStyleForSubItems = False
             If ListView1.Items(i).SubItems.Count > 1 Then
+                ListView1.Items(i).SubItems(1).BackColor = ListView1.BackColor
 
                 If ListView1.Items(i).SubItems(1).Text = "Ja" Then ' Aktiv
                     ListView1.Items(i).SubItems(1).BackColor = Color.LightSteelBlue
@@ -833,6 +834,8 @@ Public Class Form1
             Dim SR As New System.IO.StreamReader(WC.OpenRead(Url))
 
             lblprogramversion.Text = SR.ReadToEnd
+            SR.Close()
+            WC.Dispose()
 
             ' Plain text comparison with ProductVersion: any difference, including whitespace
             ' around the downloaded text, counts as a new version.
@@ -960,7 +963,8 @@ Public Class Form1
             If ListView1.Items.Count > 0 Then ListView1.Items(ListView1.Items.Count - 1).Selected = True
 
             uppdateralistanärsomhelst()
-        Catch
+        Catch ex As Exception
+            listkördajobb.Items.Add("FEL: " & ex.Message)
         End Try
     End Sub
 

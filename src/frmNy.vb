@@ -10,11 +10,11 @@ Public Class frmNy
                 ' label, so "jobbnamn.welritec_gk" shows as "jobbnamn". A name shorter than 12
                 ' characters throws, and the catch below reports it.
                 Dim arbetsstation As ListViewItem = New ListViewItem(lblfilnamn.Text.Substring(0, lblfilnamn.Text.Length - 12))
-                Form1.ListView1.Items.Add(arbetsstation)
                 ' Output mode replaces any existing file. Lines are written in this order: file
                 ' name, Ja/Nej, path, start time, then seven 0/1 day flags from Monday to Sunday.
                 ' Whatever reads the file relies on this order.
                 FileOpen(1, Application.StartupPath + "\" + lblfilnamn.Text, OpenMode.Output)
+                Form1.ListView1.Items.Add(arbetsstation)
                 PrintLine(1, lblfilnamn.Text)
                 If chkaktiv.Checked = True Then
                     arbetsstation.SubItems.Add("Ja")

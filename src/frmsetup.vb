@@ -104,7 +104,7 @@ Public Class frmsetup
     End Sub
 
     Private Sub cmdverionskoll_Click(sender As Object, e As EventArgs) Handles cmdverionskoll.Click
-        ' Network or read failures are swallowed without any message.
+        ' Network or read failures are shown in a message box.
         Try
             Dim url As String = "http://www.sample-site.example/program/ralbetia_version.txt"
             Dim dcUrl As New WebClient
@@ -112,6 +112,8 @@ Public Class frmsetup
             Dim line As String
             reader = New StreamReader(dcUrl.OpenRead(url))
             line = reader.ReadToEnd()
+            reader.Close()
+            dcUrl.Dispose()
 
             If Not Application.ProductVersion = line Then
                 Dim i As Integer = MessageBox.Show("Version " & line & " finns att ladda hem." & vbNewLine & "Vill du öppna hemsidan nu?", "Uppdatering finns", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
@@ -122,7 +124,7 @@ Public Class frmsetup
                 MsgBox("Du har den senaste versionen.")
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
