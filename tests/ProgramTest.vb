@@ -14,12 +14,6 @@ Public MustInherit Class ProgramTest
     Protected Shared ReadOnly TodayNumber As Integer = Weekday(Now, FirstDayOfWeek.Monday)
     Private ReadOnly Created As New List(Of String)
 
-    Shared Sub New()
-        ' The program leaves each update check's response open. Mono keeps the connection of an
-        ' open response, two a host, so the tests' many checks in one process would wait.
-        Net.ServicePointManager.DefaultConnectionLimit = 100
-    End Sub
-
     ''' <summary>Writes a job file as frmNy does; days are seven "1"/"0" from Monday.</summary>
     Protected Function Job(name As String, active As String, batch As String, time As String, days As String) As String
         Dim file As String = Temp(name & ".welritec_gk")
