@@ -670,7 +670,7 @@ Public Class Form1
         End Try
     End Sub
 
-    Private Sub Button3_Click_1(sender As Object, e As EventArgs) Handles cmdfärglägg.Click
+    Private Sub cmdfärglägg_Click(sender As Object, e As EventArgs) Handles cmdfärglägg.Click
 
         For i = 0 To ListView1.Items.Count - 1
 
