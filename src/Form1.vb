@@ -12,58 +12,57 @@ Public Class Form1
             '*** 
             ' Version 1
             '*** 
-            Dim nyfils As String = ""
-            Dim varvett As Integer
-            Dim däg(7) As Integer
+            Dim statustext As String = ""
+            Dim veckodag As Integer
+            Dim dagar(7) As Integer
             lblstatus.Text = ""
             ' Weekday with Sunday first gives Sunday = 1 … Saturday = 7. This shifts it to
-            ' Monday = 1 … Sunday = 7 so däg(i) matches SubItems(3 + i). Example: Monday 2 →
+            ' Monday = 1 … Sunday = 7 so dagar(i) matches SubItems(3 + i). Example: Monday 2 →
             ' 1, Sunday 1 → 7.
-            varvett = Weekday(Now, FirstDayOfWeek.Sunday)
-            If varvett = 1 Then
-                varvett = 7
+            veckodag = Weekday(Now, FirstDayOfWeek.Sunday)
+            If veckodag = 1 Then
+                veckodag = 7
             Else
-                varvett -= 1
+                veckodag -= 1
             End If
             listordning.Items.Clear()
             For Each jobb As ListViewItem In Me.ListView1.Items
                 For i As Integer = 1 To 7
-                    däg(i) = 0
+                    dagar(i) = 0
                 Next
                 ' ListBox1 is a hidden scratch list of day offsets, emptied for every job.
                 ListBox1.Items.Clear()
                 Dim jobbnamn As String = jobb.SubItems(0).Text
-                Dim sökväg As String = jobb.SubItems(3).Text
                 If jobb.SubItems(1).Text = "Ja" Then ' endast för aktiva jobb
-                    If jobb.SubItems(4).Text = "1" Then däg(1) = 1
-                    If jobb.SubItems(5).Text = "1" Then däg(2) = 1
-                    If jobb.SubItems(6).Text = "1" Then däg(3) = 1
-                    If jobb.SubItems(7).Text = "1" Then däg(4) = 1
-                    If jobb.SubItems(8).Text = "1" Then däg(5) = 1
-                    If jobb.SubItems(9).Text = "1" Then däg(6) = 1
-                    If jobb.SubItems(10).Text = "1" Then däg(7) = 1
-                    Dim Sn As String = jobb.SubItems(11).Text ' Tiden
-                    Dim var As String = (TimeString.Substring(0, 5))
+                    If jobb.SubItems(4).Text = "1" Then dagar(1) = 1
+                    If jobb.SubItems(5).Text = "1" Then dagar(2) = 1
+                    If jobb.SubItems(6).Text = "1" Then dagar(3) = 1
+                    If jobb.SubItems(7).Text = "1" Then dagar(4) = 1
+                    If jobb.SubItems(8).Text = "1" Then dagar(5) = 1
+                    If jobb.SubItems(9).Text = "1" Then dagar(6) = 1
+                    If jobb.SubItems(10).Text = "1" Then dagar(7) = 1
+                    Dim starttid As String = jobb.SubItems(11).Text
+                    Dim nutid As String = (TimeString.Substring(0, 5))
                     ' Times are compared as "HH:mm" strings, which orders correctly only for
                     ' zero-padded 24-hour values, e.g. "09:05" < "17:00". Using >= keeps a job
                     ' marked as today through its own start minute.
-                    If däg(varvett) = 1 And (jobb.SubItems(11).Text >= var) Then
+                    If dagar(veckodag) = 1 And (jobb.SubItems(11).Text >= nutid) Then
                         jobb.SubItems(2).Text = "Idag"
                         ' listordning is sorted too. The "Kl HH:mm: " prefix makes today's
                         ' jobs list in start-time order.
-                        listordning.Items.Add("Kl " & Sn & ": " & jobbnamn)
+                        listordning.Items.Add("Kl " & starttid & ": " & jobbnamn)
 
                     Else
                         ' Sunday is the last day of this week, so any later run is next week.
                         ' "8" sorts after every real offset.
-                        If varvett = 7 Then
+                        If veckodag = 7 Then
                             'nästa vecka, för det är ju söndag
                             ListBox1.Items.Add("8")
 
                         Else
-                            For i As Integer = (varvett + 1) To 7
-                                If däg(i) = 1 Then
-                                    Dim y As Integer = i - varvett
+                            For i As Integer = (veckodag + 1) To 7
+                                If dagar(i) = 1 Then
+                                    Dim y As Integer = i - veckodag
                                     If y < 0 Then
                                         ListBox1.Items.Add("8")
                                     Else
@@ -110,29 +109,29 @@ Public Class Form1
             If lblstatus.Text = "" Then
                 lblstatus.Text = "Status: väntar"
             End If
-            If nyfils <> "" Then
-                lblstatus.Text = nyfils
+            If statustext <> "" Then
+                lblstatus.Text = statustext
             End If
             ' Today's jobs replace the status set in the loop, e.g. "Status: Kl 09:00: A // Kl
             ' 17:00: B".
             If listordning.Items.Count > 0 Then
-                nyfils = ""
+                statustext = ""
                 For i As Integer = 0 To listordning.Items.Count - 1
-                    If nyfils = "" Then
-                        nyfils = "Status: " & listordning.Items(i).ToString
+                    If statustext = "" Then
+                        statustext = "Status: " & listordning.Items(i).ToString
                     Else
-                        nyfils &= " // " & listordning.Items(i).ToString
+                        statustext &= " // " & listordning.Items(i).ToString
                     End If
                 Next
-                lblstatus.Text = nyfils
+                lblstatus.Text = statustext
             End If
 
             ' Colouring reads the "Idag" texts just written, so it has to come after the loop.
             cmdfärglägg.PerformClick()
             ' NotifyIcon.Text is limited to 63 characters on .NET Framework, and longer text
-            ' throws. When no job runs today, nyfils is still "" and the tray text is cleared.
-            If nyfils.Length > 63 Then nyfils = nyfils.Substring(0, 63)
-            NotifyIcon1.Text = nyfils
+            ' throws. When no job runs today, statustext is still "" and the tray text is cleared.
+            If statustext.Length > 63 Then statustext = statustext.Substring(0, 63)
+            NotifyIcon1.Text = statustext
             ToolTip1.SetToolTip(lblstatus, lblstatus.Text)
         Catch ex As Exception
             listkördajobb.Items.Add("FEL: " & ex.Message)
@@ -229,7 +228,7 @@ Public Class Form1
             '*** 
             ' Version 1
             '*** 
-            Dim varvett As Integer
+            Dim veckodag As Integer
 
             Dim jobbnamn As String
             Dim sökväg As String
@@ -245,34 +244,33 @@ Public Class Form1
             ' *****************************************************************
             If Mnu = Minute(Now) Then Exit Sub
             Mnu = Minute(Now)
-            Dim däg(7) As Integer
-            varvett = Weekday(Now, FirstDayOfWeek.Sunday)
-            If varvett = 1 Then
-                varvett = 7
+            Dim dagar(7) As Integer
+            veckodag = Weekday(Now, FirstDayOfWeek.Sunday)
+            If veckodag = 1 Then
+                veckodag = 7
             Else
-                varvett -= 1
+                veckodag -= 1
             End If
             For Each jobb As ListViewItem In Me.ListView1.Items
                 For i As Integer = 1 To 7
-                    däg(i) = 0
+                    dagar(i) = 0
                 Next
                 ListBox1.Items.Clear()
                 jobbnamn = jobb.SubItems(0).Text
                 sökväg = jobb.SubItems(3).Text
                 If jobb.SubItems(1).Text = "Ja" Then ' endast för aktiva jobb
-                    If jobb.SubItems(4).Text = "1" Then däg(1) = 1
-                    If jobb.SubItems(5).Text = "1" Then däg(2) = 1
-                    If jobb.SubItems(6).Text = "1" Then däg(3) = 1
-                    If jobb.SubItems(7).Text = "1" Then däg(4) = 1
-                    If jobb.SubItems(8).Text = "1" Then däg(5) = 1
-                    If jobb.SubItems(9).Text = "1" Then däg(6) = 1
-                    If jobb.SubItems(10).Text = "1" Then däg(7) = 1
-                    Dim Sn As String = jobb.SubItems(11).Text ' Tiden
+                    If jobb.SubItems(4).Text = "1" Then dagar(1) = 1
+                    If jobb.SubItems(5).Text = "1" Then dagar(2) = 1
+                    If jobb.SubItems(6).Text = "1" Then dagar(3) = 1
+                    If jobb.SubItems(7).Text = "1" Then dagar(4) = 1
+                    If jobb.SubItems(8).Text = "1" Then dagar(5) = 1
+                    If jobb.SubItems(9).Text = "1" Then dagar(6) = 1
+                    If jobb.SubItems(10).Text = "1" Then dagar(7) = 1
                     Dim nutid As String = (TimeString.Substring(0, 5))
                     ' Exact minute match, so a job starts only if a tick lands inside its
                     ' "HH:mm" minute. The Mnu guard keeps two ticks in the same minute from
                     ' starting it twice.
-                    If däg(varvett) = 1 And (jobb.SubItems(11).Text = nutid) Then
+                    If dagar(veckodag) = 1 And (jobb.SubItems(11).Text = nutid) Then
                         'Kör nu
                         If System.IO.File.Exists(sökväg) Then
                             ' The .welritec_batch path is opened through its file association.
@@ -656,14 +654,14 @@ Public Class Form1
 
     End Sub
     Private Sub cmduppdateralista_Click(sender As Object, e As EventArgs) Handles cmduppdateralista.Click
-        ' varvett is Static and starts at 0, which Weekday never returns, so the first call
+        ' veckodag is Static and starts at 0, which Weekday never returns, so the first call
         ' always refreshes. After that only a change of day does.
-        Static varvett As Integer
+        Static veckodag As Integer
         Try
             ' ändast om det är en ändring...:
-            If varvett = Weekday(Now, FirstDayOfWeek.Sunday) Then Exit Sub
+            If veckodag = Weekday(Now, FirstDayOfWeek.Sunday) Then Exit Sub
 
-            varvett = Weekday(Now, FirstDayOfWeek.Sunday)
+            veckodag = Weekday(Now, FirstDayOfWeek.Sunday)
             uppdateralistanärsomhelst()
         Catch ex As Exception
             listkördajobb.Items.Add("FEL: " & ex.Message)
