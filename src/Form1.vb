@@ -813,16 +813,13 @@ Public Class Form1
     Private Sub cmdprogramversion_Click(sender As Object, e As EventArgs) Handles cmdprogramversion.Click
         Try
             If frmsetup.chkprogramuppdatering.Checked = False Then Exit Sub
-            Dim täljare As DateTime = Today
-            Dim simpel As Date = täljare.Date
 
             If frmsetup.txtsökuppdateringdatum.Text <> "" Then
-                Dim hittilldatum As Date = CType(frmsetup.txtsökuppdateringdatum.Text, Date)
-                täljare = DateTime.Now
-                täljare = täljare.AddDays(-7)
+                Dim sparatdatum As Date = CType(frmsetup.txtsökuppdateringdatum.Text, Date)
+                Dim veckasedan As DateTime = DateTime.Now.AddDays(-7)
                 ' Checks at most once per 7 days after the saved date. Example: saved on the
                 ' 10th, now the 14th: 14th − 7 = 7th, and 7th − 10th = −3 days < 0, so return.
-                If täljare.Subtract(hittilldatum).TotalDays < 0 Then
+                If veckasedan.Subtract(sparatdatum).TotalDays < 0 Then
                     Exit Sub
                 End If
             End If
