@@ -9,88 +9,88 @@ Public Class frmNy
                 ' The last 12 characters of the file name, ".welritec_gk", are cut off for the list
                 ' label, so "jobbnamn.welritec_gk" shows as "jobbnamn". A name shorter than 12
                 ' characters throws, and the catch below reports it.
-                Dim arbetsstation As ListViewItem = New ListViewItem(lblfilnamn.Text.Substring(0, lblfilnamn.Text.Length - 12))
+                Dim jobbrad As ListViewItem = New ListViewItem(lblfilnamn.Text.Substring(0, lblfilnamn.Text.Length - 12))
                 ' Output mode replaces any existing file. Lines are written in this order: file
                 ' name, Ja/Nej, path, start time, then seven 0/1 day flags from Monday to Sunday.
                 ' Whatever reads the file relies on this order.
                 FileOpen(1, Application.StartupPath + "\" + lblfilnamn.Text, OpenMode.Output)
-                Form1.ListView1.Items.Add(arbetsstation)
+                Form1.ListView1.Items.Add(jobbrad)
                 PrintLine(1, lblfilnamn.Text)
                 If chkaktiv.Checked = True Then
-                    arbetsstation.SubItems.Add("Ja")
+                    jobbrad.SubItems.Add("Ja")
                     PrintLine(1, "Ja")
                 Else
-                    arbetsstation.SubItems.Add("Nej")
+                    jobbrad.SubItems.Add("Nej")
                     PrintLine(1, "Nej")
                 End If
                 ' The "?" fills column 2 so that this row has the same layout the edit branch
                 ' writes to: 1 active, 3 path, 4 to 10 days, 11 start time.
-                arbetsstation.SubItems.Add("?")
-                arbetsstation.SubItems.Add(lblfilsökväg.Text)
+                jobbrad.SubItems.Add("?")
+                jobbrad.SubItems.Add(lblfilsökväg.Text)
                 PrintLine(1, lblfilsökväg.Text)
                 PrintLine(1, txtstarttid.Text)
                 ' Item indexes 0 to 6 follow the list order, Måndag through Söndag.
                 If listdagar.GetItemCheckState(0) = CheckState.Checked Then
                     PrintLine(1, "1")
-                    arbetsstation.SubItems.Add("1")
+                    jobbrad.SubItems.Add("1")
                 Else
                     PrintLine(1, "0")
-                    arbetsstation.SubItems.Add("0")
+                    jobbrad.SubItems.Add("0")
                 End If
 
                 If listdagar.GetItemCheckState(1) = CheckState.Checked Then
                     PrintLine(1, "1")
-                    arbetsstation.SubItems.Add("1")
+                    jobbrad.SubItems.Add("1")
                 Else
                     PrintLine(1, "0")
-                    arbetsstation.SubItems.Add("0")
+                    jobbrad.SubItems.Add("0")
                 End If
 
                 If listdagar.GetItemCheckState(2) = CheckState.Checked Then
                     PrintLine(1, "1")
-                    arbetsstation.SubItems.Add("1")
+                    jobbrad.SubItems.Add("1")
                 Else
                     PrintLine(1, "0")
-                    arbetsstation.SubItems.Add("0")
+                    jobbrad.SubItems.Add("0")
                 End If
 
                 If listdagar.GetItemCheckState(3) = CheckState.Checked Then
                     PrintLine(1, "1")
-                    arbetsstation.SubItems.Add("1")
+                    jobbrad.SubItems.Add("1")
                 Else
                     PrintLine(1, "0")
-                    arbetsstation.SubItems.Add("0")
+                    jobbrad.SubItems.Add("0")
                 End If
 
                 If listdagar.GetItemCheckState(4) = CheckState.Checked Then
                     PrintLine(1, "1")
-                    arbetsstation.SubItems.Add("1")
+                    jobbrad.SubItems.Add("1")
                 Else
                     PrintLine(1, "0")
-                    arbetsstation.SubItems.Add("0")
+                    jobbrad.SubItems.Add("0")
                 End If
 
                 If listdagar.GetItemCheckState(5) = CheckState.Checked Then
                     PrintLine(1, "1")
-                    arbetsstation.SubItems.Add("1")
+                    jobbrad.SubItems.Add("1")
                 Else
                     PrintLine(1, "0")
-                    arbetsstation.SubItems.Add("0")
+                    jobbrad.SubItems.Add("0")
                 End If
 
                 If listdagar.GetItemCheckState(6) = CheckState.Checked Then
                     PrintLine(1, "1")
-                    arbetsstation.SubItems.Add("1")
+                    jobbrad.SubItems.Add("1")
                 Else
                     PrintLine(1, "0")
-                    arbetsstation.SubItems.Add("0")
+                    jobbrad.SubItems.Add("0")
                 End If
 
                 FileClose(1)
 
                 ' The start time is added last so it lands in column 11, after the day columns,
                 ' even though the file holds it before the day flags.
-                arbetsstation.SubItems.Add(txtstarttid.Text)
+                jobbrad.SubItems.Add(txtstarttid.Text)
 
             ElseIf Me.Text = "Ändra" Then
                 ' lblmarkerad must hold an integer, or this cast throws before the row or the file
