@@ -869,8 +869,8 @@ Public Class Form1
 
         ' Get the file names.
         Dim arrFilenames() As String = e.Data.GetData("FileDrop", True)
-        Dim strSortName As String = System.IO.Path.GetFileName(CType(e.Data.GetData(DataFormats.FileDrop), String())(0))
-        frmNy.lblfilnamn.Text = strSortName
+        Dim strFileName As String = System.IO.Path.GetFileName(arrFilenames(0))
+        frmNy.lblfilnamn.Text = strFileName
         frmNy.lblfilsökväg.Text = arrFilenames(0)
         ' Same ".welritec_batch" to ".welritec_gk" rename as Button5. DragEnter has already required
         ' exactly one .welritec_batch file.
