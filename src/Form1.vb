@@ -783,14 +783,14 @@ Public Class Form1
 
     Private Sub cmdladdasenastelogg_Click(sender As Object, e As EventArgs) Handles cmdladdasenastelogg.Click
         Try
-            Dim läsaipost As String
-            läsaipost = frmsetup.txtsökväglog.Text & "\LastSyncs.log"
+            Dim loggfil As String
+            loggfil = frmsetup.txtsökväglog.Text & "\LastSyncs.log"
             Dim strText As String = ""
 
-            If File.Exists(läsaipost) Then
+            If File.Exists(loggfil) Then
                 ' Any read error, such as the file being in use, leaves the previous text in
                 ' the box.
-                Dim sr As StreamReader = New StreamReader(läsaipost)
+                Dim sr As StreamReader = New StreamReader(loggfil)
 
                 Do While sr.Peek() <> -1
                     ' ReadLine drops the line ending and vbCrLf is added back, because a
@@ -804,7 +804,7 @@ Public Class Form1
                 txtsenastelogg.SelectionStart = 0
                 txtsenastelogg.SelectionLength = 0
             Else
-                txtsenastelogg.Text = "Filen finns inte (" & läsaipost & ")"
+                txtsenastelogg.Text = "Filen finns inte (" & loggfil & ")"
             End If
         Catch ex As Exception
         End Try
