@@ -46,7 +46,7 @@ Public Class Form1
                     ' Times are compared as "HH:mm" strings, which orders correctly only for
                     ' zero-padded 24-hour values, e.g. "09:05" < "17:00". Using >= keeps a job
                     ' marked as today through its own start minute.
-                    If dagar(veckodag) = 1 And (jobb.SubItems(11).Text >= nutid) Then
+                    If dagar(veckodag) = 1 And (starttid >= nutid) Then
                         jobb.SubItems(2).Text = "Idag"
                         ' listordning is sorted too. The "Kl HH:mm: " prefix makes today's
                         ' jobs list in start-time order.
